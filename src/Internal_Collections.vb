@@ -1,0 +1,142 @@
+''' <summary>
+''' Drawn cards move from unshuffleedDeck to shuffleedDeck, so the two lists together always hold
+''' the 52 cards.
+''' </summary>
+Friend NotInheritable Class Deck
+    Dim unshuffleedDeck As List(Of Card)
+    Dim shuffleedDeck As List(Of Card)
+    Sub New()
+        'generates 52 standard playing cards and puts them in the unshuffleedDeck
+        unshuffleedDeck = New List(Of Card)()
+        shuffleedDeck = New List(Of Card)()
+
+        ' Suits are added in the order s, c, h, d with ranks 1 to 13, so index 0 is rank 1 of "s"
+        ' until shuffled.
+        For i As Integer = 1 To 13
+            unshuffleedDeck.Add(New Card(i, "s"c))
+        Next
+
+        For i As Integer = 1 To 13
+            unshuffleedDeck.Add(New Card(i, "c"c))
+        Next
+
+        For i As Integer = 1 To 13
+            unshuffleedDeck.Add(New Card(i, "h"c))
+        Next
+
+        For i As Integer = 1 To 13
+            unshuffleedDeck.Add(New Card(i, "d"c))
+        Next
+
+    End Sub
+
+    Public Function Draw() As Card
+
+        'Remove the top card from the deck
+        Dim topCard As Card = unshuffleedDeck(0)
+        unshuffleedDeck.RemoveAt(0)
+        'Add the card to the shuffleed deck
+        shuffleedDeck.Add(topCard)
+        'return the top card
+        Draw = topCard
+
+
+    End Function
+
+    Public Sub Shuffle()
+        ' Only the cards not yet drawn are shuffled.
+        Call shuffler(Of Card)(Me.unshuffleedDeck)
+
+    End Sub
+
+    Public Sub Reset()
+        ' Rebuilds all 52 cards in the fixed order, so Shuffle must be called again afterwards.
+        unshuffleedDeck = New List(Of Card)()
+        shuffleedDeck = New List(Of Card)()
+
+        For i As Integer = 1 To 13
+            unshuffleedDeck.Add(New Card(i, "s"c))
+        Next
+
+        For i As Integer = 1 To 13
+            unshuffleedDeck.Add(New Card(i, "c"c))
+        Next
+
+        For i As Integer = 1 To 13
+            unshuffleedDeck.Add(New Card(i, "h"c))
+        Next
+
+        For i As Integer = 1 To 13
+            unshuffleedDeck.Add(New Card(i, "d"c))
+        Next
+
+    End Sub
+
+
+End Class
+
+Friend NotInheritable Class Round
+
+    'Internal representation of a pot in the game
+    Dim potValue As Double
+
+    Dim player1 As BlackjackHand
+    Dim player2 As BlackjackHand
+    Dim parent As Trader
+
+    Sub New(ByVal potValue As Double, ByVal parent As Trader)
+        Me.potValue = potValue
+        Me.parent = parent
+        player1 = New BlackjackHand(Me.parent._portfolio.Draw())
+        player1.AddCard(Me.parent._portfolio.Draw())
+        player2 = New BlackjackHand(Me.parent._portfolio.Draw())
+        player2.AddCard(Me.parent._portfolio.Draw())
+
+        Dim player1Raise As Boolean = player1.IsBlackjack()
+
+
+        'If we had a raise situation
+        If player1Raise Then
+
+            'If the other player called then we have a split pot
+            If player2.IsBlackjack() Then
+                potSplit()
+            End If
+
+            'increment the pot and add a raise
+            Me.potValue *= 1.5
+            potRaised()
+
+
+        End If
+
+
+        'if player2 raised
+        If player2.IsBlackjack() Then
+            'player2's raise situation
+            potRaised2()
+
+        End If
+    End Sub
+
+    Private Sub bothPass()
+
+    End Sub
+
+    Public Sub Finish()
+
+    End Sub
+
+    Private Sub potSplit()
+
+    End Sub
+
+    Private Sub potRaised()
+
+    End Sub
+
+    Private Sub potRaised2()
+
+    End Sub
+
+End Class
