@@ -3,6 +3,7 @@
 ''' the 52 cards.
 ''' </summary>
 Friend NotInheritable Class Deck
+    Implements IResettable
     Dim unshuffleedDeck As List(Of Card)
     Dim shuffleedDeck As List(Of Card)
     Sub New()
@@ -49,7 +50,12 @@ Friend NotInheritable Class Deck
 
     End Sub
 
-    Public Sub Reset()
+    Public Function Count() As Integer
+        'the cards not yet drawn
+        Count = unshuffleedDeck.Count
+    End Function
+
+    Public Sub Reset() Implements IResettable.Reset
         ' Rebuilds all 52 cards in the fixed order, so Shuffle must be called again afterwards.
         unshuffleedDeck = New List(Of Card)()
         shuffleedDeck = New List(Of Card)()
@@ -120,23 +126,34 @@ Friend NotInheritable Class Round
     End Sub
 
     Private Sub bothPass()
-
+        'both stand: the higher hand takes the pot, equal hands split it
+        If player1.Value() > player2.Value() Then
+            potRaised()
+        ElseIf player2.Value() > player1.Value() Then
+            potRaised2()
+        Else
+            potSplit()
+        End If
     End Sub
 
     Public Sub Finish()
-
+        'after a blackjack the constructor has already paid
+        If Not player1.IsBlackjack() AndAlso Not player2.IsBlackjack() Then
+            bothPass()
+        End If
     End Sub
 
     Private Sub potSplit()
-
+        parent._scores(0) += potValue / 2
+        parent._scores(1) += potValue / 2
     End Sub
 
     Private Sub potRaised()
-
+        parent._scores(0) += potValue
     End Sub
 
     Private Sub potRaised2()
-
+        parent._scores(1) += potValue
     End Sub
 
 End Class
