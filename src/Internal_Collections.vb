@@ -107,6 +107,7 @@ Friend NotInheritable Class Round
             'If the other player called then we have a split pot
             If player2.IsBlackjack() Then
                 potSplit()
+                Exit Sub
             End If
 
             'increment the pot and add a raise

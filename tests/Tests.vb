@@ -81,4 +81,13 @@ Public Class Tests
         Assert.Equal(New Double() {score1, score2}, table._scores)
     End Sub
 
+    <Fact>
+    Public Sub TwoBlackjacksOnlySplitThePot()
+        For deal As Integer = 1 To 20000
+            Dim table As New Trader()
+            table.Advance()
+            Assert.InRange(table._scores.Sum(), 10.0, 15.0)
+        Next
+    End Sub
+
 End Class
