@@ -1,32 +1,32 @@
 ''' <summary>
-''' Drawn cards move from unshuffleedDeck to shuffleedDeck, so the two lists together always hold
+''' Drawn cards move from undrawnCards to drawnCards, so the two lists together always hold
 ''' the 52 cards.
 ''' </summary>
 Friend NotInheritable Class Deck
     Implements IResettable
-    Dim unshuffleedDeck As List(Of Card)
-    Dim shuffleedDeck As List(Of Card)
+    Dim undrawnCards As List(Of Card)
+    Dim drawnCards As List(Of Card)
     Sub New()
-        'generates 52 standard playing cards and puts them in the unshuffleedDeck
-        unshuffleedDeck = New List(Of Card)()
-        shuffleedDeck = New List(Of Card)()
+        'generates 52 standard playing cards and puts them in undrawnCards
+        undrawnCards = New List(Of Card)()
+        drawnCards = New List(Of Card)()
 
         ' Suits are added in the order s, c, h, d with ranks 1 to 13, so index 0 is rank 1 of "s"
         ' until shuffled.
         For i As Integer = 1 To 13
-            unshuffleedDeck.Add(New Card(i, "s"c))
+            undrawnCards.Add(New Card(i, "s"c))
         Next
 
         For i As Integer = 1 To 13
-            unshuffleedDeck.Add(New Card(i, "c"c))
+            undrawnCards.Add(New Card(i, "c"c))
         Next
 
         For i As Integer = 1 To 13
-            unshuffleedDeck.Add(New Card(i, "h"c))
+            undrawnCards.Add(New Card(i, "h"c))
         Next
 
         For i As Integer = 1 To 13
-            unshuffleedDeck.Add(New Card(i, "d"c))
+            undrawnCards.Add(New Card(i, "d"c))
         Next
 
     End Sub
@@ -34,10 +34,10 @@ Friend NotInheritable Class Deck
     Public Function Draw() As Card
 
         'Remove the top card from the deck
-        Dim topCard As Card = unshuffleedDeck(0)
-        unshuffleedDeck.RemoveAt(0)
-        'Add the card to the shuffleed deck
-        shuffleedDeck.Add(topCard)
+        Dim topCard As Card = undrawnCards(0)
+        undrawnCards.RemoveAt(0)
+        'Add the card to the drawn cards
+        drawnCards.Add(topCard)
         'return the top card
         Draw = topCard
 
@@ -46,34 +46,34 @@ Friend NotInheritable Class Deck
 
     Public Sub Shuffle()
         ' Only the cards not yet drawn are shuffled.
-        Call shuffler(Of Card)(Me.unshuffleedDeck)
+        shuffler(Of Card)(undrawnCards)
 
     End Sub
 
     Public Function Count() As Integer
         'the cards not yet drawn
-        Count = unshuffleedDeck.Count
+        Count = undrawnCards.Count
     End Function
 
     Public Sub Reset() Implements IResettable.Reset
         ' Rebuilds all 52 cards in the fixed order, so Shuffle must be called again afterwards.
-        unshuffleedDeck = New List(Of Card)()
-        shuffleedDeck = New List(Of Card)()
+        undrawnCards = New List(Of Card)()
+        drawnCards = New List(Of Card)()
 
         For i As Integer = 1 To 13
-            unshuffleedDeck.Add(New Card(i, "s"c))
+            undrawnCards.Add(New Card(i, "s"c))
         Next
 
         For i As Integer = 1 To 13
-            unshuffleedDeck.Add(New Card(i, "c"c))
+            undrawnCards.Add(New Card(i, "c"c))
         Next
 
         For i As Integer = 1 To 13
-            unshuffleedDeck.Add(New Card(i, "h"c))
+            undrawnCards.Add(New Card(i, "h"c))
         Next
 
         For i As Integer = 1 To 13
-            unshuffleedDeck.Add(New Card(i, "d"c))
+            undrawnCards.Add(New Card(i, "d"c))
         Next
 
     End Sub
