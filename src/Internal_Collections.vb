@@ -93,10 +93,10 @@ Friend NotInheritable Class Round
     Sub New(ByVal potValue As Double, ByVal parent As Trader)
         Me.potValue = potValue
         Me.parent = parent
-        player1 = New BlackjackHand(Me.parent._portfolio.Draw())
-        player1.AddCard(Me.parent._portfolio.Draw())
-        player2 = New BlackjackHand(Me.parent._portfolio.Draw())
-        player2.AddCard(Me.parent._portfolio.Draw())
+        player1 = New BlackjackHand(Me.parent._deck.Draw())
+        player1.AddCard(Me.parent._deck.Draw())
+        player2 = New BlackjackHand(Me.parent._deck.Draw())
+        player2.AddCard(Me.parent._deck.Draw())
 
         Dim player1Raise As Boolean = player1.IsBlackjack()
 

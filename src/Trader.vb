@@ -4,7 +4,7 @@
 Friend NotInheritable Class Trader
     Implements IPlayer, IResettable
 
-    Friend _portfolio As New Deck()
+    Friend _deck As New Deck()
     'points won by player 1 and player 2
     Friend _scores(1) As Double
 
@@ -13,14 +13,14 @@ Friend NotInheritable Class Trader
     End Sub
 
     Public Sub Reset() Implements IResettable.Reset
-        _portfolio.Reset()
-        _portfolio.Shuffle()
+        _deck.Reset()
+        _deck.Shuffle()
         Array.Clear(_scores)
     End Sub
 
     Public Function IsReady() As Boolean Implements IPlayer.IsReady
         'a round deals 4 cards
-        IsReady = _portfolio.Count() >= 4
+        IsReady = _deck.Count() >= 4
     End Function
 
     Public Sub Advance() Implements IPlayer.Advance

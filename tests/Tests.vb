@@ -75,8 +75,8 @@ Public Class Tests
     <InlineData(12, 15.0, 0.0)>
     Public Sub RoundPaysThePotToTheWinningHand(ByVal drawnFirst As Integer, ByVal score1 As Double, ByVal score2 As Double)
         Dim table As New Trader()
-        table._portfolio = New Deck()
-        drawn(table._portfolio, drawnFirst)
+        table._deck = New Deck()
+        drawn(table._deck, drawnFirst)
         table.Advance()
         Assert.Equal(New Double() {score1, score2}, table._scores)
     End Sub
