@@ -112,7 +112,7 @@ Friend NotInheritable Class Round
 
             'increment the pot and add a raise
             Me.potValue *= 1.5
-            potRaised()
+            payPlayer1()
 
 
         End If
@@ -121,7 +121,7 @@ Friend NotInheritable Class Round
         'if player2 raised
         If player2.IsBlackjack() Then
             'player2's raise situation
-            potRaised2()
+            payPlayer2()
 
         End If
     End Sub
@@ -129,9 +129,9 @@ Friend NotInheritable Class Round
     Private Sub bothPass()
         'both stand: the higher hand takes the pot, equal hands split it
         If player1.Value() > player2.Value() Then
-            potRaised()
+            payPlayer1()
         ElseIf player2.Value() > player1.Value() Then
-            potRaised2()
+            payPlayer2()
         Else
             potSplit()
         End If
@@ -149,11 +149,11 @@ Friend NotInheritable Class Round
         parent._scores(1) += potValue / 2
     End Sub
 
-    Private Sub potRaised()
+    Private Sub payPlayer1()
         parent._scores(0) += potValue
     End Sub
 
-    Private Sub potRaised2()
+    Private Sub payPlayer2()
         parent._scores(1) += potValue
     End Sub
 
