@@ -98,11 +98,8 @@ Friend NotInheritable Class Round
         player2 = New BlackjackHand(Me.parent._deck.Draw())
         player2.AddCard(Me.parent._deck.Draw())
 
-        Dim player1Raise As Boolean = player1.IsBlackjack()
-
-
         'If we had a raise situation
-        If player1Raise Then
+        If player1.IsBlackjack() Then
 
             'If the other player called then we have a split pot
             If player2.IsBlackjack() Then
